@@ -83,19 +83,25 @@ Public MustInherit Class Entity
     ''' <summary>
     ''' Represents the x-coordinate of Entity's Location.
     ''' </summary>
-    Public ReadOnly Property X() As Integer
+    Public Property X() As Integer
         Get
             Return _location.X
         End Get
+        Set(ByVal value As Integer)
+            _location.X = value
+        End Set
     End Property
 
     ''' <summary>
     ''' Represents the y-coordinate of the entity's Location.
     ''' </summary>
-    Public ReadOnly Property Y() As Integer
+    Public Property Y() As Integer
         Get
             Return _location.Y
         End Get
+        Set(ByVal value As Integer)
+            _location.Y = value
+        End Set
     End Property
 
     ''' <summary>
