@@ -349,7 +349,8 @@ Public Class ScopeForm
             .DrawFieldVectors = ChargeScope.DrawFieldVectors
 
             For Each ch As Charge In ChargeScope.GetCharges()
-                .Charges.Add(ch)
+                ' A copy, so that moving a charge later leaves the saved view as it was.
+                .Charges.Add(ch.Clone())
             Next
 
             .ViewSize = New Point(ChargeScope.ClientRectangle.Width, ChargeScope.ClientRectangle.Height)
@@ -377,12 +378,13 @@ Public Class ScopeForm
     End Sub
 
     Private Sub LoadConfigs()
-        '   remove all
-        For x As Integer = 2 To ChargeArraysToolStripMenuItem.DropDownItems.Count - 1
-            ' This keeps the first two items, the save entry and its separator, and removes
-            ' everything after them. The loop bound is read once, so it runs Count - 2 times and
-            ' always removes at index 2.
-            ChargeArraysToolStripMenuItem.DropDownItems.RemoveAt(2)
+        '   remove all saved ones
+        Dim first As Integer = ChargeArraysToolStripMenuItem.DropDownItems.IndexOf(DipoleToolStripMenuItem) + 1
+        For x As Integer = first To ChargeArraysToolStripMenuItem.DropDownItems.Count - 1
+            ' This keeps the designer's items, the save entry, its separator and the presets up to
+            ' Dipole, and removes the saved ones after them. The loop bound is read once, so it
+            ' always removes at index first.
+            ChargeArraysToolStripMenuItem.DropDownItems.RemoveAt(first)
         Next
 
         '   re-add all
