@@ -71,8 +71,9 @@ Public Class Charge
 
     ''' <summary>
     ''' Maps onto ChargeValue. Reading rounds it to Integer. Setting it replaces the whole charge,
-    ''' sign included.
+    ''' sign included. Saved files hold ChargeValue alone, so a fraction is not rounded away.
     ''' </summary>
+    <Xml.Serialization.XmlIgnore()> _
     Public Property Size() As Integer
         Get
             Return ChargeValue
