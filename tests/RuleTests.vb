@@ -47,11 +47,16 @@ Public Class RuleTests
         Assert.Equal(field.Direction, force.Direction, 6)
     End Sub
 
+    Private Shared Function ScopeHolding(ByVal g As Guide) As ChargeScope
+        Dim scope = ScopeWith()
+        scope.Entities.Add(g)
+        Return scope
+    End Function
+
     <Fact()> _
     Public Sub DraggingAGuideHandleMovesOnlyThatEnd()
         Dim g As New Guide()
-        Dim scope = ScopeWith()
-        scope.Entities.Add(g)
+        Dim scope = ScopeHolding(g)
         Drag(scope, New Point(110, 10), New Point(115, 30), New Point(120, 40))
         Assert.Equal({New Point(10, 10), New Point(120, 40)}, {g.Location, g.EndPoint})
     End Sub
@@ -59,8 +64,7 @@ Public Class RuleTests
     <Fact()> _
     Public Sub DraggingAGuideLineMovesItWholeAndItIsHitWhereItNowIs()
         Dim g As New Guide()
-        Dim scope = ScopeWith()
-        scope.Entities.Add(g)
+        Dim scope = ScopeHolding(g)
         Drag(scope, New Point(60, 10), New Point(70, 50))
         Assert.Equal({New Point(20, 50), New Point(120, 50)}, {g.Location, g.EndPoint})
         Raise(scope, "OnMouseDown", Mouse(New Point(80, 52)))
@@ -70,8 +74,7 @@ Public Class RuleTests
     <Fact()> _
     Public Sub PressAwayFromAGuideStartsARubberBandInstead()
         Dim g As New Guide()
-        Dim scope = ScopeWith()
-        scope.Entities.Add(g)
+        Dim scope = ScopeHolding(g)
         Raise(scope, "OnMouseDown", Mouse(New Point(60, 60)))
         Assert.False(g.Dragging)
         Assert.Single(scope.Entities.OfType(Of RubberBand)())
