@@ -88,13 +88,14 @@ Partial Public Class Guide
         Public u As Point
 
         ''' <summary>
-        ''' t comes from X when u.X is nonzero, otherwise from Y. A zero direction vector never
-        ''' matches. t is not limited to 0..1, so the whole infinite line counts.
+        ''' t comes from the longer axis of u, X on a tie, so a click beside a steep line stays near
+        ''' it. A zero direction vector never matches. t is not limited to 0..1, so the whole
+        ''' infinite line counts.
         ''' </summary>
         Public Function IsOnLine(ByVal pt As Point) As Boolean
             Dim t As Single
 
-            If u.X <> 0 Then
+            If u.X <> 0 And Math.Abs(u.X) >= Math.Abs(u.Y) Then
                 t = CSng((pt.X - r0.X) / u.X)
             ElseIf u.Y <> 0 Then
                 t = CSng((pt.Y - r0.Y) / u.Y)

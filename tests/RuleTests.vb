@@ -59,6 +59,9 @@ Public Class RuleTests
         Dim scope = ScopeHolding(g)
         Drag(scope, New Point(110, 10), New Point(115, 30), New Point(120, 40))
         Assert.Equal({New Point(10, 10), New Point(120, 40)}, {g.Location, g.EndPoint})
+        Drag(scope, New Point(120, 40), New Point(13, 210))
+        Raise(scope, "OnMouseDown", Mouse(New Point(15, 110)))
+        Assert.True(g.Dragging)
     End Sub
 
     <Fact()> _
