@@ -683,7 +683,7 @@ Public Class ChargeScope
 
         Select Case e.Button
             Case Windows.Forms.MouseButtons.Left
-                If SelectedCharge IsNot Nothing Then
+                If selected Then
                     dragging = True
                 End If
             Case Windows.Forms.MouseButtons.Middle
@@ -761,8 +761,9 @@ Public Class ChargeScope
 
             Dim bounds As Rectangle = bandSelection.GetBoundingBox()
             For Each c In Charges
-                If bounds.Contains(c.Location) Then
-                    ' Band hits are added to the current selection, which is not cleared first.
+                If bounds.Contains(c.Location) AndAlso Not SelectedCharges.Contains(c) Then
+                    ' Band hits are added to the current selection, which is not cleared first, and
+                    ' a charge already in it is not added twice.
                     SelectedCharges.Add(c)
                 End If
             Next
@@ -865,11 +866,15 @@ Public Class ChargeScope
         OnChargeModified()
     End Sub
     Public Sub RemoveCharge(ByVal c As Charge)
-        ' Raises no event and does not touch the selection lists.
+        ' Raises no event. The charge leaves the selection too.
         Charges.Remove(c)
+        _selectedCharges.Remove(c)
+        If c Is SelectedCharge Then SelectedCharge = Nothing
     End Sub
     Public Sub ClearCharges()
         Charges.Clear()
+        _selectedCharges.Clear()
+        SelectedCharge = Nothing
     End Sub
     Public Sub SetSelectedChargeValues(ByVal chargeValue As Double)
         For Each c As Charge In SelectedCharges

@@ -108,6 +108,7 @@ Public Class JobTests
             Click(f.ChargeScope, first.Location)
             f.DeleteToolStripMenuItem1.PerformClick()
             Assert.DoesNotContain(first, f.ChargeScope.GetCharges())
+            Assert.Empty(f.ChargeScope.SelectedCharges)
 
             Click(f.ChargeScope, New Point(20, 30))
             f.InsertChargeToolStripMenuItem.PerformClick()
@@ -224,6 +225,7 @@ Public Class JobTests
                                Drag(f.ChargeScope, saved(0), New Point(5, 5))
                                f.ChargeArraysToolStripMenuItem.DropDownItems(5).PerformClick()
                                Assert.Equal(saved, f.ChargeScope.GetCharges().Select(Function(c) c.Location))
+                               Assert.Empty(f.ChargeScope.SelectedCharges)
                            End Using
 
                            ApplicationState.Current.ChargeConfigs.Clear()
