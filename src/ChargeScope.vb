@@ -491,6 +491,7 @@ Public Class ChargeScope
         Loop While step1 < 150.0F
 
         g.DrawPath(Pens.Black, gp)
+        gp.Dispose()
     End Sub
 
     Private Sub SetupGraphics(ByRef g As Graphics)
@@ -631,6 +632,11 @@ Public Class ChargeScope
                 c.Draw(e.Graphics)
             End If
         Next
+
+        imgFieldVector.Dispose()
+        imgFieldLine.Dispose()
+        imgTemp.Dispose()
+        imgTemp2.Dispose()
 
         FrameTime = Now.Subtract(starting).TotalMilliseconds
     End Sub

@@ -26,7 +26,9 @@ Public Class RubberBand
         ' The fill has alpha 20 out of 255, so charges under the band stay visible.
         rect.Location = New Point(rect.X + 2, rect.Y + 1)
         rect.Size = New Size(rect.Size.Width - 4, rect.Size.Height - 2)
-        g.FillRectangle(New SolidBrush(Color.FromArgb(20, 255, 0, 0)), rect)
+        Using b As New SolidBrush(Color.FromArgb(20, 255, 0, 0))
+            g.FillRectangle(b, rect)
+        End Using
 
     End Sub
 
