@@ -28,12 +28,12 @@ Public Class Charge
     Public Shadows Function Clone1() As Charge
         Dim result As New Charge()
         result.Location = Me.Location
+        result.Size = Me.Size
         result.ChargeValue = Me.ChargeValue
         result.Dragging = Me.Dragging
         result.DrawChildren = Me.DrawChildren
         result.Index = Me.Index
         result.IsPositive = Me.IsPositive
-        result.Size = Me.Size
 
         Return result
 

@@ -316,7 +316,7 @@ Public Class ChargeScope
                 End If
             End If
 
-            If forceCache.ContainsKey(p) Then
+            If clipMaxForce AndAlso forceCache.ContainsKey(p) Then
                 ' Returns a clone because DrawParticleLine rescales Magnitude and shifts Direction
                 ' on the Force it gets back. Changing the cached instance would corrupt later
                 ' lookups of the same point.
@@ -358,7 +358,8 @@ Public Class ChargeScope
             ' The cap keeps points next to a charge from producing huge values. With the default
             ' of 500000, a trace step in DrawParticleLine is at most 5 in magnitude after dividing
             ' by 100000.
-            f.Magnitude = Math.Min(MaxFieldSize, Math.Sqrt(totalx ^ 2 + totaly ^ 2))
+            f.Magnitude = Math.Sqrt(totalx ^ 2 + totaly ^ 2)
+            If clipMaxForce Then f.Magnitude = Math.Min(MaxFieldSize, f.Magnitude)
 
             If Double.IsNaN(f.Direction) Then
                 f.Direction = 0
@@ -367,7 +368,8 @@ Public Class ChargeScope
                 f.Magnitude = 0
             End If
 
-            ' The clipped value is what gets cached.
+            ' Only clipped values are cached, so an unclipped call is computed afresh.
+            If Not clipMaxForce Then Return f
             forceCache.Add(p, f)
 
             Return forceCache(p).Clone()
