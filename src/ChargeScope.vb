@@ -236,7 +236,6 @@ Public Class ChargeScope
         Dim magnitude As Double = 0, c_direction As Double
         ' Coulomb constant in N·m²/C².
         Dim dx As Integer, dy As Integer, K As Double = 8.9875 * (10 ^ 9)
-        Dim totalForce As Double = 0, totalDirection As Double = 0
         Dim totalx As Double = 0, totaly As Double = 0
 
         For Each cx In Charges
@@ -396,16 +395,14 @@ Public Class ChargeScope
     ''' </summary>
     Private Function NiceAtan(ByVal x As Double, ByVal y As Double) As Double
         Dim c_direction As Double = Math.Atan((y / x))
-        Dim a As Double = x
-        Dim b As Double = y
 
         Select Case True
-            Case (a >= 0 And b >= 0)
-            Case (a < 0 And b >= 0)
+            Case (x >= 0 And y >= 0)
+            Case (x < 0 And y >= 0)
                 c_direction += Math.PI
-            Case (a < 0 And b < 0)
+            Case (x < 0 And y < 0)
                 c_direction += Math.PI
-            Case (a >= 0 And b < 0)
+            Case (x >= 0 And y < 0)
                 c_direction = (2 * Math.PI) + c_direction
         End Select
 
@@ -416,10 +413,7 @@ Public Class ChargeScope
     ''' Refills Forces with one field sample per grid node, which Paint then draws. An 800×600
     ''' control at Stepping 8 gives 101 × 76 = 7676 samples.
     ''' </summary>
-    Private Sub DrawLocalFieldLines(ByVal state As Object)
-        Dim g As Graphics = DirectCast(state, Graphics)
-        Dim t As Timer = New Timer()
-
+    Private Sub DrawLocalFieldLines(ByVal g As Graphics)
         ' Cleared first so Forces holds only this frame's samples.
         Forces.Clear()
 
@@ -435,10 +429,7 @@ Public Class ChargeScope
     ''' Seeds FieldLineCount rings of start points, 2 pixels apart, around each charge. With
     ''' FieldLineCount = 1 that is a 3×3 block minus the centre, so 8 lines per charge.
     ''' </summary>
-    Private Sub DrawParticleLines(ByVal state As Object)
-        Dim g As Graphics = DirectCast(state, Graphics)
-        Dim t As Timer = New Timer()
-
+    Private Sub DrawParticleLines(ByVal g As Graphics)
         Dim lineCount As Integer = FieldLineCount
         Dim chargePoints As New Dictionary(Of Point, Charge)
 
@@ -582,13 +573,6 @@ Public Class ChargeScope
         Dim imgFieldLine As New Bitmap(Me.Width, Me.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
         Dim gFieldLine As Graphics = Nothing
 
-        Dim imgTemp As New Bitmap(Me.Width, Me.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
-
-        Dim imgTemp2 As New Bitmap(Me.Width, Me.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
-
-        Dim t1 As New Threading.Thread(AddressOf DrawParticleLines)
-        Dim t2 As New Threading.Thread(AddressOf DrawLocalFieldLines)
-
         SetupGraphics(e.Graphics)
 
         If DrawFieldLines Then
@@ -603,15 +587,10 @@ Public Class ChargeScope
             DrawLocalFieldLines(gFieldVector)
         End If
 
-        Dim waittimeout As Integer = 10
-
         For Each c In Charges
             ' Forces are computed every frame, even when DrawChargeForces hides them.
             Me.CalcForce(c)
         Next
-
-        If t2.IsAlive Then t2.Join(waittimeout * 1000)
-        If t1.IsAlive Then t1.Join(waittimeout * 1000)
 
         If gFieldVector IsNot Nothing Then gFieldVector.Dispose()
         If gFieldLine IsNot Nothing Then gFieldLine.Dispose()
@@ -637,8 +616,6 @@ Public Class ChargeScope
 
         imgFieldVector.Dispose()
         imgFieldLine.Dispose()
-        imgTemp.Dispose()
-        imgTemp2.Dispose()
 
         FrameTime = Now.Subtract(starting).TotalMilliseconds
     End Sub
