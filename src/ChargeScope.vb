@@ -233,7 +233,7 @@ Public Class ChargeScope
     ''' </summary>
     Public Sub CalcForce(ByVal c1 As Charge)
         If c1 Is Nothing Then Exit Sub
-        Dim magnitude As Double = 0, c_direction As Double
+        Dim distance As Double = 0, c_direction As Double
         ' Coulomb constant in N·m²/C².
         Dim dx As Integer, dy As Integer, K As Double = 8.9875 * (10 ^ 9)
         Dim totalx As Double = 0, totaly As Double = 0
@@ -253,7 +253,7 @@ Public Class ChargeScope
             c_direction = NiceAtan(-dx, dy)
 
             ' This is the distance r. It is squared in the sums below.
-            magnitude = Math.Sqrt((cx.X - c1.X) ^ 2 + (cx.Y - c1.Y) ^ 2)
+            distance = Math.Sqrt((cx.X - c1.X) ^ 2 + (cx.Y - c1.Y) ^ 2)
 
             Dim dn As Integer = 1
             ' And binds tighter than Or, so this reads as both positive, or both negative. Like
@@ -264,11 +264,11 @@ Public Class ChargeScope
             End If
 
             If c1.ChargeValue = 0 Then
-                totalx += K * Math.Abs(cx.ChargeValue) / magnitude ^ 2 * Math.Cos(c_direction) * dn
-                totaly += K * Math.Abs(cx.ChargeValue) / magnitude ^ 2 * Math.Sin(c_direction) * dn
+                totalx += K * Math.Abs(cx.ChargeValue) / distance ^ 2 * Math.Cos(c_direction) * dn
+                totaly += K * Math.Abs(cx.ChargeValue) / distance ^ 2 * Math.Sin(c_direction) * dn
             Else
-                totalx += K * Math.Abs(c1.ChargeValue) * Math.Abs(cx.ChargeValue) / magnitude ^ 2 * Math.Cos(c_direction) * dn
-                totaly += K * Math.Abs(c1.ChargeValue) * Math.Abs(cx.ChargeValue) / magnitude ^ 2 * Math.Sin(c_direction) * dn
+                totalx += K * Math.Abs(c1.ChargeValue) * Math.Abs(cx.ChargeValue) / distance ^ 2 * Math.Cos(c_direction) * dn
+                totaly += K * Math.Abs(c1.ChargeValue) * Math.Abs(cx.ChargeValue) / distance ^ 2 * Math.Sin(c_direction) * dn
             End If
         Next
 
@@ -322,7 +322,7 @@ Public Class ChargeScope
                 Return forceCache(p).Clone()
             End If
 
-            Dim magnitude As Double = 0, c_direction As Double
+            Dim distanceSquared As Double = 0, c_direction As Double
             Dim dx As Integer, dy As Integer, K As Double = 8.9875 * (10 ^ 9)
             Dim totalx As Double = 0, totaly As Double = 0
 
@@ -335,10 +335,10 @@ Public Class ChargeScope
 
                 ' The square root is squared again, so this holds r² rather than r. For a charge
                 ' at (0,0) and p at (3,4) it is 25.
-                magnitude = Math.Sqrt((cx.X - p.X) ^ 2 + (cx.Y - p.Y) ^ 2) ^ 2
+                distanceSquared = Math.Sqrt((cx.X - p.X) ^ 2 + (cx.Y - p.Y) ^ 2) ^ 2
 
                 ' p lies exactly on this charge. Skipping it avoids dividing by zero.
-                If magnitude = 0 Then Continue For
+                If distanceSquared = 0 Then Continue For
 
                 Dim dn As Integer = 1
                 ' A positive charge points the field away from itself, and a negative one toward
@@ -346,8 +346,8 @@ Public Class ChargeScope
                 If cx.IsPositive Then
                     dn = -1
                 End If
-                totalx += K * Math.Abs(cx.ChargeValue) / magnitude * Math.Cos(c_direction) * dn
-                totaly += K * Math.Abs(cx.ChargeValue) / magnitude * Math.Sin(c_direction) * dn
+                totalx += K * Math.Abs(cx.ChargeValue) / distanceSquared * Math.Cos(c_direction) * dn
+                totaly += K * Math.Abs(cx.ChargeValue) / distanceSquared * Math.Sin(c_direction) * dn
             Next
 
             Dim f As New Force()
