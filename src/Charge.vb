@@ -25,7 +25,7 @@ Public Class Charge
         Return Cloner.CreateClone(Me)
     End Function
 
-    Public Shadows Function Clone1() As Charge
+    Public Function CloneWithoutChildren() As Charge
         Dim result As New Charge()
         result.Location = Me.Location
         result.Size = Me.Size

@@ -83,9 +83,7 @@ Public Class Force
 
     Public Function Clone() As Force
         Dim result As New Force()
-        ' X and Y are copied in two steps, so the result ends up equal to Me.Location.
-        result.Location = New Point(Me.X, result.Y)
-        result.Location = New Point(result.X, Me.Y)
+        result.Location = Me.Location
         result.Magnitude = Me.Magnitude
         result.Direction = Me.Direction
         result.Index = Me.Index
