@@ -68,9 +68,9 @@ Partial Class ScopeForm
         Me.WithoutSizeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HideChargesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LinesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.FieldLinesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ForceLinesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ElectricFieldVectorsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ForceLinesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FieldLinesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DistanceLinesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripSeparator()
         Me.HideAllLinesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -445,24 +445,10 @@ Partial Class ScopeForm
         '
         'LinesToolStripMenuItem
         '
-        Me.LinesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FieldLinesToolStripMenuItem, Me.ForceLinesToolStripMenuItem, Me.ElectricFieldVectorsToolStripMenuItem, Me.DistanceLinesToolStripMenuItem, Me.ToolStripMenuItem4, Me.HideAllLinesToolStripMenuItem, Me.ShowAllLinesToolStripMenuItem, Me.ToolStripMenuItem5, Me.ToggleAllLinesToolStripMenuItem})
+        Me.LinesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ElectricFieldVectorsToolStripMenuItem, Me.ForceLinesToolStripMenuItem, Me.FieldLinesToolStripMenuItem, Me.DistanceLinesToolStripMenuItem, Me.ToolStripMenuItem4, Me.HideAllLinesToolStripMenuItem, Me.ShowAllLinesToolStripMenuItem, Me.ToolStripMenuItem5, Me.ToggleAllLinesToolStripMenuItem})
         Me.LinesToolStripMenuItem.Name = "LinesToolStripMenuItem"
         Me.LinesToolStripMenuItem.Size = New System.Drawing.Size(201, 22)
         Me.LinesToolStripMenuItem.Text = "Lines"
-        '
-        'FieldLinesToolStripMenuItem
-        '
-        Me.FieldLinesToolStripMenuItem.Checked = True
-        Me.FieldLinesToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.FieldLinesToolStripMenuItem.Name = "FieldLinesToolStripMenuItem"
-        Me.FieldLinesToolStripMenuItem.Size = New System.Drawing.Size(182, 22)
-        Me.FieldLinesToolStripMenuItem.Text = "Electric Field Vectors"
-        '
-        'ForceLinesToolStripMenuItem
-        '
-        Me.ForceLinesToolStripMenuItem.Name = "ForceLinesToolStripMenuItem"
-        Me.ForceLinesToolStripMenuItem.Size = New System.Drawing.Size(182, 22)
-        Me.ForceLinesToolStripMenuItem.Text = "Force Lines"
         '
         'ElectricFieldVectorsToolStripMenuItem
         '
@@ -470,7 +456,21 @@ Partial Class ScopeForm
         Me.ElectricFieldVectorsToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.ElectricFieldVectorsToolStripMenuItem.Name = "ElectricFieldVectorsToolStripMenuItem"
         Me.ElectricFieldVectorsToolStripMenuItem.Size = New System.Drawing.Size(182, 22)
-        Me.ElectricFieldVectorsToolStripMenuItem.Text = "Field Lines"
+        Me.ElectricFieldVectorsToolStripMenuItem.Text = "Electric Field Vectors"
+        '
+        'ForceLinesToolStripMenuItem
+        '
+        Me.ForceLinesToolStripMenuItem.Name = "ForceLinesToolStripMenuItem"
+        Me.ForceLinesToolStripMenuItem.Size = New System.Drawing.Size(182, 22)
+        Me.ForceLinesToolStripMenuItem.Text = "Force Lines"
+        '
+        'FieldLinesToolStripMenuItem
+        '
+        Me.FieldLinesToolStripMenuItem.Checked = True
+        Me.FieldLinesToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.FieldLinesToolStripMenuItem.Name = "FieldLinesToolStripMenuItem"
+        Me.FieldLinesToolStripMenuItem.Size = New System.Drawing.Size(182, 22)
+        Me.FieldLinesToolStripMenuItem.Text = "Field Lines"
         '
         'DistanceLinesToolStripMenuItem
         '
@@ -832,7 +832,7 @@ Partial Class ScopeForm
     Friend WithEvents WithoutSizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HideChargesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LinesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents FieldLinesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ElectricFieldVectorsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ForceLinesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DistanceLinesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
@@ -875,7 +875,7 @@ Partial Class ScopeForm
     Friend WithEvents chValue As System.Windows.Forms.ColumnHeader
     Friend WithEvents SetChargeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GuideToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ElectricFieldVectorsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FieldLinesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ChargeArraysToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ElectroStaticLenseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AlternatingChargesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

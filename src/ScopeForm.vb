@@ -161,14 +161,9 @@ Public Class ScopeForm
         ChargeScope.ClearCharges()
         ChargeScope.Invalidate()
     End Sub
-    ''' <summary>
-    ''' This item's caption is "Electric Field Vectors" and it toggles DrawFieldVectors.
-    ''' ElectricFieldVectorsToolStripMenuItem has the caption "Field Lines" and toggles
-    ''' DrawFieldLines.
-    ''' </summary>
-    Private Sub FieldLinesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FieldLinesToolStripMenuItem.Click
+    Private Sub ElectricFieldVectorsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ElectricFieldVectorsToolStripMenuItem.Click
         ChargeScope.DrawFieldVectors = Not ChargeScope.DrawFieldVectors
-        FieldLinesToolStripMenuItem.Checked = ChargeScope.DrawFieldVectors
+        ElectricFieldVectorsToolStripMenuItem.Checked = ChargeScope.DrawFieldVectors
         ChargeScope.Forces.Clear()
         ChargeScope.Invalidate()
     End Sub
@@ -313,9 +308,9 @@ Public Class ScopeForm
         End
     End Sub
 
-    Private Sub ElectricFieldVectorsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ElectricFieldVectorsToolStripMenuItem.Click
+    Private Sub FieldLinesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FieldLinesToolStripMenuItem.Click
         ChargeScope.DrawFieldLines = Not ChargeScope.DrawFieldLines
-        ElectricFieldVectorsToolStripMenuItem.Checked = ChargeScope.DrawFieldLines
+        FieldLinesToolStripMenuItem.Checked = ChargeScope.DrawFieldLines
         ChargeScope.Refresh()
     End Sub
 

@@ -170,12 +170,12 @@ Public Class JobTests
     <Fact()> _
     Public Sub LinesMenuTogglesEachLayerAndItsCheckMark()
         Using f = Shown()
-            f.FieldLinesToolStripMenuItem.PerformClick()
             f.ElectricFieldVectorsToolStripMenuItem.PerformClick()
+            f.FieldLinesToolStripMenuItem.PerformClick()
             f.ForceLinesToolStripMenuItem.PerformClick()
             Dim s = f.ChargeScope
             Assert.Equal({False, False, True}, {s.DrawFieldVectors, s.DrawFieldLines, s.DrawChargeForces})
-            Assert.Equal({False, False, True}, {f.FieldLinesToolStripMenuItem.Checked, f.ElectricFieldVectorsToolStripMenuItem.Checked, f.ForceLinesToolStripMenuItem.Checked})
+            Assert.Equal({False, False, True}, {f.ElectricFieldVectorsToolStripMenuItem.Checked, f.FieldLinesToolStripMenuItem.Checked, f.ForceLinesToolStripMenuItem.Checked})
         End Using
     End Sub
 
