@@ -44,7 +44,6 @@ Public Class ScopeForm
 
     Sub GenElectrostaticLens()
         Dim c1, c2 As Charge
-        Dim positive As Boolean = True
         Dim delta As New Point(150, 150)
         c1 = New Charge()
         ' This builds a 150x150 square. The two +1 charges sit at x = W/3, 75 pixels above and
@@ -80,7 +79,6 @@ Public Class ScopeForm
 
     Sub GenDipole()
         Dim c1, c2 As Charge
-        Dim positive As Boolean = True
         Dim delta As New Point(100, 100)
         c1 = New Charge()
         ' +1 is placed 50 pixels below centre and -1 is placed 50 pixels above it.
@@ -111,12 +109,12 @@ Public Class ScopeForm
         lvProperties.BeginUpdate()
         Try
             lvProperties.Items.Clear()
-            For Each Charge As Charge In charges
-                lvProperties.Items.Add(GetChargeItem("Index", Charge.Index))
-                lvProperties.Items.Add(GetChargeItem("Charge", Charge.ChargeValue))
-                lvProperties.Items.Add(GetChargeItem("X", Charge.X))
-                lvProperties.Items.Add(GetChargeItem("Y", Charge.Y))
-                For Each child As Force In Charge.Children
+            For Each c As Charge In charges
+                lvProperties.Items.Add(GetChargeItem("Index", c.Index))
+                lvProperties.Items.Add(GetChargeItem("Charge", c.ChargeValue))
+                lvProperties.Items.Add(GetChargeItem("X", c.X))
+                lvProperties.Items.Add(GetChargeItem("Y", c.Y))
+                For Each child As Force In c.Children
                     lvProperties.Items.Add(GetChargeItem("| F |", child.Magnitude))
                     ' 57.29577951308232 is 180/π, converting radians to degrees. For example,
                     ' 1.5708 shows as 90.0°.
@@ -274,8 +272,7 @@ Public Class ScopeForm
         Dim msg As String = "Cursor: ( " & e.X & " , " & e.Y & " )"
         If Not ChargeScope.SelectedCharge Is Nothing Then msg &= "    Selected Charge: ( " & ChargeScope.SelectedCharge.X & " , " & ChargeScope.SelectedCharge.Y & " )"
 
-        ' Items(0) is tsStatus, the only status strip item.
-        Me.ssMain.Items(0).Text = msg
+        tsStatus.Text = msg
         ssMain.Refresh()
 
     End Sub
@@ -348,7 +345,7 @@ Public Class ScopeForm
                 .Charges.Add(ch.Clone())
             Next
 
-            .ViewSize = New Point(ChargeScope.ClientRectangle.Width, ChargeScope.ClientRectangle.Height)
+            .ViewSize = New Size(ChargeScope.ClientRectangle.Width, ChargeScope.ClientRectangle.Height)
         End With
 
         ' The whole list is written back to the file, and then the menu is rebuilt so the new
@@ -464,52 +461,50 @@ Public Class ScopeForm
             ' MaxFieldSize 500000, FieldLineCount 1 and 5 charges gives about 0.006 + 750 + 5,
             ' plus the forces and entities, so roughly 755. Assigning the Double result to an
             ' Integer rounds it.
-            ops = (CType(.Width / .MaxFieldSize, Double) + CType(.Height / .MaxFieldSize, Double)) * .GetCharges().Count() + (.FieldLineCount ^ 2 * 150) * .GetCharges().Count + .Forces.Count + .Entities.Count + .GetCharges().Count
+            ops = (.Width / .MaxFieldSize + .Height / .MaxFieldSize) * .GetCharges().Count + (.FieldLineCount ^ 2 * 150) * .GetCharges().Count + .Forces.Count + .Entities.Count + .GetCharges().Count
         End With
 
         msg = "With your current settings, each frame currently takes " + FormatNumber(ops, 0, , , TriState.True) + " operations"
 
-        Dim i As Integer
+        Dim inBand As Boolean
         ' The bands are 0 to 1000, 1000 to 3000, 4000 to 6000 and 6000 to 100000000, each with
         ' both ends included. Anything negative, between 3000 and 4000, or above 100000000 gets
         ' only the base message.
         Select Case (ops)
             Case Is < 0, Is > 1000
-                ' i is an Integer holding Booleans, so True is stored as -1 and False as 0, and
-                ' the If tests for nonzero.
-                i = False
+                inBand = False
             Case Else
-                i = True
+                inBand = True
         End Select
 
-        If i Then
+        If inBand Then
             msg &= "." + vbNewLine + "That's realy nothing, your system may be causing the slow down"
         Else
             Select Case (ops)
                 Case Is < 1000, Is > 3000
-                    i = False
+                    inBand = False
                 Case Else
-                    i = True
+                    inBand = True
             End Select
-            If i Then
+            If inBand Then
                 msg &= "." + vbNewLine + "I dont think this is actually a very intense setting. I ran pretty well in development under these settings, but that was on a 4GHz dual core, you could try lower settings."
             Else
                 Select Case (ops)
                     Case Is < 4000, Is > 6000
-                        i = False
+                        inBand = False
                     Case Else
-                        i = True
+                        inBand = True
                 End Select
-                If i Then
+                If inBand Then
                     msg &= "!" + vbNewLine + "That's quite a few operations, you may want to decrease the intensity settings (use HighSpeed, or lowering the number of field lines for example)"
                 Else
                     Select Case (ops)
                         Case Is < 6000, Is > 100000000
-                            i = False
+                            inBand = False
                         Case Else
-                            i = True
+                            inBand = True
                     End Select
-                    If i Then
+                    If inBand Then
                         ' The estimate is 0.00007 seconds per operation, rounded up. For example,
                         ' 20000 ops gives 1.4, shown as 2 seconds.
                         msg &= "!!" + vbNewLine + "Holy smokes! I cant believe I'm running at all!! At this rate each frame will take about " & Math.Ceiling(ops * 0.00007) & " seconds! (Individual results will vary)"
