@@ -1,9 +1,5 @@
 Option Explicit On
 
-Imports System.Drawing
-Imports System.Drawing.Drawing2D
-Imports System.Xml
-
 <Serializable()> _
 Public Class Force
     Inherits Entity

@@ -1,6 +1,3 @@
-Imports System.Xml
-Imports System.Drawing.Drawing2D
-
 Public Class ScopeForm
 
     Const ConfigPath As String = "./charge_configs.xml"

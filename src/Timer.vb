@@ -1,5 +1,3 @@
-Imports System
-
 Public Class Timer
 
     Private startTime As Date
