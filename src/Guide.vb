@@ -78,6 +78,7 @@ Partial Public Class Guide
             Me.Dragging = True
             Return True
         End If
+        Return False
     End Function
 
     Private lineInfo As ParametricLine
