@@ -622,8 +622,7 @@ Public Class ChargeScope
 
     Private Sub ChargeScope_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDoubleClick
         If _selectedCharge Is Nothing Then Exit Sub
-        ' Only IsPositive flips. ChargeValue keeps its sign, and the calculations read polarity
-        ' from IsPositive.
+        ' Setting IsPositive negates ChargeValue, so the charge keeps its size and changes sign.
         _selectedCharge.IsPositive = Not _selectedCharge.IsPositive
         OnChargeModified()
         Invalidate()
@@ -863,8 +862,8 @@ Public Class ChargeScope
     End Sub
     Public Sub SetSelectedChargeValues(ByVal chargeValue As Double)
         For Each c As Charge In SelectedCharges
-            ' The value is assigned as given. A negative value does not change IsPositive, and the
-            ' calculations use absolute values, so polarity stays the same.
+            ' The value is assigned as given, sign included, so a negative value makes the charge
+            ' negative.
             c.ChargeValue = chargeValue
         Next
 
